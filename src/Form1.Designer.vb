@@ -1459,10 +1459,10 @@ Partial Class Form1
     Friend WithEvents TextBox2 As TextBox
     Private WithEvents lblUDPOut As Label
     Friend WithEvents TimerUDPLed As Timer
-    Private WithEvents pnlMsg As Panel
-    Private WithEvents lblCountDown As Label
-    Private WithEvents lblMsg As Label
-    Private WithEvents TimerCloseMsg As Timer
+    Friend WithEvents pnlMsg As Panel
+    Friend WithEvents lblCountDown As Label
+    Friend WithEvents lblMsg As Label
+    Friend WithEvents TimerCloseMsg As Timer
     Friend WithEvents pbDonate As PictureBox
-    Private WithEvents lblCallsign As Label
+    Friend WithEvents lblCallsign As Label
 End Class

@@ -23,6 +23,8 @@ Partial Public Class Form1
 
     Private Rig As OmniRig.RigX
     Private OurRigNo As Integer
+    Private Delegate Sub ShowRigStatusDelegate()
+    Private Delegate Sub ShowRigParamsDelegate()
 
     Public freqOld As Long
 
@@ -190,7 +192,7 @@ Partial Public Class Form1
         ' default location first.
         Me.Visible = False ' immediately hide this master form
         writeDebug("Form1: Load() restoring window position")
-        helper.RestorePosition(Me, appname)
+        RestorePosition(Me, appname)
 
         writeDebug("Form1: Load() loading data from csv file")
         csvloaded = LoadCSVData()

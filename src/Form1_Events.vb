@@ -7,20 +7,6 @@ Imports System.Text.RegularExpressions
 Partial Public Class Form1
     Inherits Form
 
-    Private Declare Function CreateRoundRectRgn Lib "Gdi32.dll" (ByVal iLeft As Integer, ByVal iTop As Integer, ByVal iRight As Integer, ByVal iBottom As Integer, ByVal iWidth As Integer, ByVal iHeight As Integer) As IntPtr
-
-    Const PM_SPLITON As Integer = 1 << 15
-    Const PM_TX As Integer = 1 << 22   ' tx or rx
-    Const PM_CW_U As Integer = 1 << 23   ' cw-u
-    Const PM_CW_L As Integer = 1 << 24   ' cw-l
-    Const PM_SSB_U As Integer = 1 << 25   ' usb
-    Const PM_SSB_L As Integer = 1 << 26   ' lsb
-    Const PM_DIG_U As Integer = 1 << 27   ' fsk-r, data-u
-    Const PM_DIG_L As Integer = 1 << 28   ' psk, data-l
-    Const PM_AM As Integer = 1 << 29   ' am
-    Const PM_FM As Integer = 1 << 30   ' fm
-
-
     Public Sub InitApplication()
 
         ' After setup, state is reset before the INI values are read back in.
@@ -233,7 +219,7 @@ Partial Public Class Form1
         ShowRigParams()
     End Sub
 
-    Private Sub OmniRigEngine_StatusChange(RigNumber As Long)
+    Private Sub OmniRigEngine_StatusChange(RigNumber As Long) Handles OmniRigEngine.StatusChange
         If RigNumber = OurRigNo Then
             ' OmniRig events arrive off the UI thread. Invoke runs the update on the form's thread
             ' and waits for it to finish.
@@ -241,7 +227,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub OmniRigEngine_ParamsChange(RigNumber As Long, Params As Long)
+    Private Sub OmniRigEngine_ParamsChange(RigNumber As Long, Params As Long) Handles OmniRigEngine.ParamsChange
         If RigNumber = OurRigNo Then
             Me.Invoke(New ShowRigParamsDelegate(AddressOf ShowRigParams))
         End If
@@ -673,5 +659,15 @@ Partial Public Class Form1
 
     End Sub
 
+
+    ''' <summary>
+    ''' Shows the yellow "searching ..." label for a moment without blocking the UI thread.
+    ''' </summary>
+    Private Async Sub Flash()
+        LabelSearching.Visible = True
+        LabelSearching.BringToFront()
+        Await Task.Delay(300)
+        LabelSearching.Visible = False
+    End Sub
 
 End Class

@@ -30,7 +30,7 @@ Public Class updater
     End Sub
 
     Private Sub LinkLabel1_Click(sender As Object, e As EventArgs) Handles LinkLabel1.Click
-        ShellExecute(Me.Handle, "open", "https://www.tuner-site.example/tunerreminder/", Nothing, Nothing, SW_SHOWNORMAL)
+        ShellExecute(Me.Handle, "open", "https://www.tuner-site.example/tunerreminder/", "", "", SW_SHOWNORMAL)
     End Sub
 
     Private Sub updater_Load(sender As Object, e As EventArgs) Handles MyBase.Load
