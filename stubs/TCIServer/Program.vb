@@ -4,7 +4,8 @@
 ' Listens on ws://127.0.0.1:PORT/ only, serves one client at a time. Each line typed on
 ' stdin is sent to the client as one text message; each message from the client is
 ' printed. TUNE:rx,value; and SPLIT_ENABLE:rx,value; are confirmed in lower case.
-' End of stdin stops the server.
+' End of stdin, Ctrl+C or a kill stops the server; like the radio software closing, it
+' then sends the client a close frame.
 Module Program
     Private ReadOnly SendLock As New SemaphoreSlim(1, 1)
     Private Current As WebSocket
@@ -20,15 +21,27 @@ Module Program
         listener.Start()
         Console.WriteLine($"listening on 127.0.0.1:{port}")
         Task.Run(Sub() ServeAsync(listener).Wait())
+        Dim onSigterm = Runtime.InteropServices.PosixSignalRegistration.Create(Runtime.InteropServices.PosixSignal.SIGTERM, Sub(c) CloseClient())
+        Dim onSigint = Runtime.InteropServices.PosixSignalRegistration.Create(Runtime.InteropServices.PosixSignal.SIGINT, Sub(c) CloseClient())
         Dim line As String = Console.ReadLine()
         While line IsNot Nothing
             SendLine(line)
             line = Console.ReadLine()
         End While
         Console.WriteLine("stdin closed, stopping")
+        CloseClient()
         listener.Stop()
         Return 0
     End Function
+
+    Private Sub CloseClient()
+        Dim ws = Current
+        If ws Is Nothing OrElse ws.State <> WebSocketState.Open Then Return
+        Try
+            ws.CloseOutputAsync(WebSocketCloseStatus.EndpointUnavailable, "server stopping", CancellationToken.None).Wait(1000)
+        Catch ex As Exception
+        End Try
+    End Sub
 
     Private Sub SendLine(line As String)
         Dim ws = Current

@@ -51,12 +51,18 @@ Public Module Ui
         Return updateMessage
     End Function
 
+    ''' <summary>Runs a step on the UI thread; a step stuck behind a dialog fails instead of hanging.</summary>
     Public Function Run(Of T)(f As Func(Of T)) As T
-        Return CType(context.Invoke(f), T)
+        Dim pending = context.BeginInvoke(f)
+        If Not pending.AsyncWaitHandle.WaitOne(30000) Then Throw New TimeoutException("UI step stuck: " & CloseMessageBox(0))
+        Return CType(context.EndInvoke(pending), T)
     End Function
 
     Public Sub Run(a As Action)
-        context.Invoke(a)
+        Run(Function()
+                a()
+                Return True
+            End Function)
     End Sub
 
     ''' <summary>Starts a step that may open a modal dialog, without waiting for it.</summary>
@@ -89,4 +95,62 @@ Public Module Ui
                 End Function, timeoutMs)
         Return text
     End Function
+
+    ''' <summary>
+    ''' Waits for an InputBox (under Mono's VB runtime a plain Form with a Label, a TextBox and OK as
+    ''' its AcceptButton), types the answer, presses OK and returns the prompt ("" if none came).
+    ''' </summary>
+    Public Function AnswerInputBox(answer As String, Optional timeoutMs As Integer = 5000) As String
+        Dim prompt As String = ""
+        WaitFor(Function()
+                    For Each f As Form In Application.OpenForms
+                        If f.GetType() Is GetType(Form) AndAlso f.AcceptButton IsNot Nothing Then
+                            prompt = f.Controls.OfType(Of Label)().First().Text
+                            f.Controls.OfType(Of TextBox)().First().Text = answer
+                            f.AcceptButton.PerformClick()
+                            Return True
+                        End If
+                    Next
+                    Return False
+                End Function, timeoutMs)
+        Return prompt
+    End Function
+
+    ''' <summary>Restarts the connections from Form1.inifile as Setup does.</summary>
+    Public Sub Restart()
+        Run(Sub()
+                Main.fromSetup = True
+                Main.restartTCI = True
+                Main.stopAllConnections()
+                Main.InitApplication()
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Runs body with Form1.inifile pointed at a new INI in WorkDir holding the entries
+    ''' ("Section/Key=Value") and the connections restarted from it; then closes the other open
+    ''' windows, points inifile back and restarts from the real INI.
+    ''' </summary>
+    Public Sub WithIni(body As Action, ParamArray entries As String())
+        StartProgram()
+        Dim ini = Path.Combine(WorkDir, "test.ini"), saved = Run(Function() Main.inifile)
+        File.Delete(ini)
+        For Each e In entries
+            Dim i = e.IndexOf("/"c), j = e.IndexOf("="c)
+            helper.INI_WriteValueToFile(e.Substring(0, i), e.Substring(i + 1, j - i - 1), e.Substring(j + 1), ini)
+        Next
+        Run(Sub() Main.inifile = ini)
+        Try
+            Restart()
+            body()
+        Finally
+            Run(Sub()
+                    For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot Main AndAlso x.Visible).ToList()
+                        f.Close()
+                    Next
+                    Main.inifile = saved
+                End Sub)
+            Restart()
+        End Try
+    End Sub
 End Module
