@@ -6,10 +6,7 @@ Public Class InstanceCheckTests
     Private ReadOnly started As New List(Of Process)
 
     Private Shared Function CopyProgram(name As String) As String
-        Dim root = AppDomain.CurrentDomain.BaseDirectory
-        While Not Directory.Exists(Path.Combine(root, "stubs"))
-            root = Path.GetDirectoryName(root.TrimEnd("/"c))
-        End While
+        Dim root = Ui.RepoRoot()
         Dim source = Path.Combine(root, "src/bin/Debug/net48")
         Dim target = Path.Combine(Ui.WorkDir, name)
         Directory.CreateDirectory(target)

@@ -31,10 +31,7 @@ Public Class TciServer
     End Sub
 
     Public Sub Start()
-        Dim root = AppDomain.CurrentDomain.BaseDirectory
-        While Not Directory.Exists(Path.Combine(root, "stubs"))
-            root = Path.GetDirectoryName(root.TrimEnd("/"c))
-        End While
+        Dim root = Ui.RepoRoot()
         Dim info As New ProcessStartInfo("dotnet", Path.Combine(root, "stubs/TCIServer/bin/Debug/net10.0/TCIServer.dll") & " " & Port) With {
             .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True}
         server = Process.Start(info)

@@ -34,6 +34,15 @@ Public Module Ui
         End Get
     End Property
 
+    ''' <summary>The repository's top folder, found upwards from the test binaries.</summary>
+    Public Function RepoRoot() As String
+        Dim root = AppDomain.CurrentDomain.BaseDirectory
+        While Not Directory.Exists(Path.Combine(root, "stubs"))
+            root = Path.GetDirectoryName(root.TrimEnd("/"c))
+        End While
+        Return root
+    End Function
+
     ''' <summary>
     ''' Starts the program once as its start-up does: a new INI beside the executable, tuner.csv in
     ''' the working directory, Form1 shown. Returns the update check's message.
