@@ -173,6 +173,7 @@ Partial Class Form1
         Me.DataGridView1.Size = New System.Drawing.Size(444, 157)
         Me.DataGridView1.TabIndex = 6
         Me.DataGridView1.Visible = False
+        Me.DataGridView1.AllowUserToAddRows = False
         '
         'tray
         '

@@ -126,10 +126,7 @@ Partial Public Class Form1
     Public TCI As New TCICore
     Public UDPSendActive As Boolean
     Public UDPIPSend As IPAddress
-    ''' <summary>
-    ''' A Short holds ports only up to 32767.
-    ''' </summary>
-    Public UDPPortSend As Short
+    Public UDPPortSend As Integer
 
     Public csvloaded As Boolean
 

@@ -8,6 +8,7 @@ Public Class TciServer
     Public ReadOnly Port As Integer
     Private server As Process
     Private ReadOnly output As New List(Of String)
+    Private ReadOnly savedIni As String
 
     Public Sub New()
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
@@ -16,17 +17,15 @@ Public Class TciServer
         probe.Stop()
         Start()
         Ui.StartProgram()
-        Ui.Run(Sub()
-                   Dim f = Ui.Main
-                   helper.INI_WriteValueToFile("Connection", "Type", "TCI", f.inifile)
-                   helper.INI_WriteValueToFile("Connection", "TCIaddress", "127.0.0.1", f.inifile)
-                   helper.INI_WriteValueToFile("Connection", "TCIport", Port, f.inifile)
-                   helper.INI_WriteValueToFile("Connection", "TCIReceiver", "1", f.inifile)
-                   f.fromSetup = True
-                   f.restartTCI = True
-                   f.stopAllConnections()
-                   f.InitApplication()
-               End Sub)
+        savedIni = Ui.Run(Function() Ui.Main.inifile)
+        Dim ini = Path.Combine(Ui.WorkDir, "tci.ini")
+        File.Delete(ini)
+        helper.INI_WriteValueToFile("Connection", "Type", "TCI", ini)
+        helper.INI_WriteValueToFile("Connection", "TCIaddress", "127.0.0.1", ini)
+        helper.INI_WriteValueToFile("Connection", "TCIport", Port, ini)
+        helper.INI_WriteValueToFile("Connection", "TCIReceiver", "1", ini)
+        Ui.Run(Sub() Ui.Main.inifile = ini)
+        Ui.Restart()
         Assert.True(WaitForLine("client connected"))
     End Sub
 
@@ -72,7 +71,8 @@ Public Class TciServer
 
     Public Sub Dispose() Implements IDisposable.Dispose
         [Stop]()
-        Ui.Run(Sub() Ui.Main.stopAllConnections())
+        Ui.Run(Sub() Ui.Main.inifile = savedIni)
+        Ui.Restart()
     End Sub
 End Class
 

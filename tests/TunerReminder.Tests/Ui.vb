@@ -63,7 +63,7 @@ Public Module Ui
     ''' <summary>Runs a step on the UI thread; a step stuck behind a dialog fails instead of hanging.</summary>
     Public Function Run(Of T)(f As Func(Of T)) As T
         Dim pending = context.BeginInvoke(f)
-        If Not pending.AsyncWaitHandle.WaitOne(30000) Then Throw New TimeoutException("UI step stuck: " & CloseMessageBox(0))
+        If Not pending.AsyncWaitHandle.WaitOne(30000) Then Throw New TimeoutException("UI step stuck")
         Return CType(context.EndInvoke(pending), T)
     End Function
 
