@@ -105,7 +105,7 @@ Public Class TciTests
         Assert.True(Ui.WaitFor(Function() Ui.Main.isSplit AndAlso Ui.Main.filterfreq = 14201))
         Assert.Equal(Drawing.Color.Red, Ui.Run(Function() Ui.Main.LabelSplit.BackColor))
         Assert.True(Ui.WaitFor(Function() Ui.Main.foundArr(0, 4) = "14200"))
-        Ui.Run(Sub() Ui.Main.LabelSplit.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ui.Main.LabelSplit, {EventArgs.Empty}))
+        Click(Function(f) f.LabelSplit)
         Assert.True(tci.WaitForLine("< SPLIT_ENABLE:0,true;"))
         Assert.True(tci.WaitForLine("< SPLIT_ENABLE:0,false;"))
         Assert.True(Ui.WaitFor(Function() Not Ui.Main.isSplit AndAlso Ui.Main.filterfreq = 14060))
@@ -121,22 +121,26 @@ Public Class TciTests
         Assert.Equal(Drawing.Color.DarkGray, Ui.Run(Function() Ui.Main.LblTuneButton.BackColor))
     End Sub
 
-    Private Shared Sub ClickTune()
-        Ui.Post(Sub() Ui.Main.LblTuneButton.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ui.Main.LblTuneButton, {EventArgs.Empty}))
+    ''' <summary>Clicks a label of the main window; posted, since a click may open a message box.</summary>
+    Private Shared Sub Click(pick As Func(Of Form1, Label))
+        Ui.Post(Sub()
+                    Dim target = pick(Ui.Main)
+                    target.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
+                End Sub)
     End Sub
 
     <Fact>
     Sub TuneButtonTunesWhilePoweredAndRefusesWithoutPower()
         tci.Send("stop;")
         Assert.True(Ui.WaitFor(Function() Not Ui.Main.TCIPowerOn))
-        ClickTune()
+        Click(Function(f) f.LblTuneButton)
         Assert.Equal("Tuning not available, TCI not connected or Thetis not powered up!", Ui.CloseMessageBox())
         tci.Send("start;")
         Assert.True(Ui.WaitFor(Function() Ui.Main.TCIPowerOn))
-        ClickTune()
+        Click(Function(f) f.LblTuneButton)
         Assert.True(tci.WaitForLine("< TUNE:0,true;"))
         Assert.True(Ui.WaitFor(Function() Ui.Main.TCITuning AndAlso Ui.Main.TimerTCITune.Enabled))
-        ClickTune()
+        Click(Function(f) f.LblTuneButton)
         Assert.True(tci.WaitForLine("< TUNE:0,false;"))
         Assert.True(Ui.WaitFor(Function() Not Ui.Main.TCITuning AndAlso Not Ui.Main.TimerTCITune.Enabled))
         Assert.True(Ui.WaitFor(Function() Ui.Main.LblTuneButton.BackColor = Drawing.Color.Green))
