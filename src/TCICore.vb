@@ -19,6 +19,7 @@ Public Class TCICore
         helper.writeDebug("TCICore: reConnect() ip=" & ip & " port=" & port)
         ' Replaces the socket object because a used ClientWebSocket cannot call ConnectAsync
         ' again.
+        ws.Dispose() 'release the old one
         ws = New ClientWebSocket 'make a new websocket object
         helper.writeDebug("TCICore: reConnect() calling connect()")
         ' Connect is not awaited. It returns at its first Await and the handshake goes on in the
@@ -184,9 +185,10 @@ Public Class TCICore
             Form1.commState = True
             listenerRunning = True
 
-            ' A message longer than 1024 bytes arrives in several reads. Each chunk is passed to
-            ' parseTCI on its own.
+            ' A message longer than 1024 bytes arrives in several reads. The chunks are joined and
+            ' the whole message is passed to parseTCI.
             Dim buffer = New ArraySegment(Of Byte)(New Byte(1023) {})   'reserve 1024 bytes in buffer (which might get discarded)
+            Dim message As New List(Of Byte)
 
             Dim receiveResult As WebSocketReceiveResult
 
@@ -194,9 +196,14 @@ Public Class TCICore
                 helper.writeDebug("TCICore: startListener() reading data from buffer")
                 ' The same array is reused for every read, so only the first Count bytes are
                 ' valid.
-                receiveResult = Await ws.ReceiveAsync(New ArraySegment(Of Byte)(buffer.Array), CancellationToken.None)
-                ' After a Close frame the state becomes CloseReceived, so leaving the Do loop also
-                ' ends the While loop.
+                Try
+                    receiveResult = Await ws.ReceiveAsync(New ArraySegment(Of Byte)(buffer.Array), CancellationToken.None)
+                Catch ex As Exception
+                    ' A link dropped without a Close frame (crash, network loss) counts as closed.
+                    receiveResult = New WebSocketReceiveResult(0, WebSocketMessageType.Close, True)
+                End Try
+                ' After a Close frame the state becomes CloseReceived, and after a dropped link
+                ' Aborted, so leaving the Do loop also ends the While loop.
                 If receiveResult.MessageType = WebSocketMessageType.Close Then
 
                     helper.writeDebug("TCICore: startListener() websocket closed!")
@@ -213,11 +220,14 @@ Public Class TCICore
                         helper.writeDebug("TCICore: startListener() websocket open. stop connect timer")
                         Form1.Timer2.Stop() 'stop connection timer (not needed anymore)
                     End If
-                    Dim buf As String = Encoding.UTF8.GetString(buffer.Array, 0, receiveResult.Count)
-                    Form1.receivedTxt.Text = Form1.receivedTxt.Text & buf & vbCrLf
-                    helper.writeDebug("TCICore: startListener() received from TCI=" & buf)
-                    parseTCI(buf)
-                    buf = ""
+                    message.AddRange(New ArraySegment(Of Byte)(buffer.Array, 0, receiveResult.Count))
+                    If receiveResult.EndOfMessage Then
+                        Dim buf As String = Encoding.UTF8.GetString(message.ToArray())
+                        Form1.receivedTxt.Text = Form1.receivedTxt.Text & buf & vbCrLf
+                        helper.writeDebug("TCICore: startListener() received from TCI=" & buf)
+                        parseTCI(buf)
+                        buf = ""
+                    End If
                 End If
             Loop Until receiveResult.EndOfMessage  'return only if message complete
 

@@ -48,6 +48,13 @@ Public Class TciServer
         SyncLock output : output.Clear() : End SyncLock
     End Sub
 
+    ''' <summary>Kills the server, as a crash or a network loss does: no close frame.</summary>
+    Public Sub Kill()
+        server.Kill()
+        server.WaitForExit(5000)
+        SyncLock output : output.Clear() : End SyncLock
+    End Sub
+
     ''' <summary>Sends lines as the radio does.</summary>
     Public Sub Send(ParamArray lines As String())
         For Each line In lines
@@ -149,6 +156,12 @@ Public Class TciTests
     <Fact>
     Sub LostLinkShowsNoConnectionAndTimer2Reconnects()
         tci.Stop()
+        Assert.True(Ui.WaitFor(Function() Ui.Main.LabelConnStatus.Text.Contains("NO CONNECTION! (try reconnect)") AndAlso Ui.Main.Timer2.Enabled))
+        tci.Start()
+        Assert.True(tci.WaitForLine("client connected", 10000))
+        Assert.True(Ui.WaitFor(Function() Ui.Main.commState AndAlso Not Ui.Main.Timer2.Enabled))
+        ' a link dropped without a close frame is lost and reconnected the same way
+        tci.Kill()
         Assert.True(Ui.WaitFor(Function() Ui.Main.LabelConnStatus.Text.Contains("NO CONNECTION! (try reconnect)") AndAlso Ui.Main.Timer2.Enabled))
         tci.Start()
         Assert.True(tci.WaitForLine("client connected", 10000))
