@@ -105,8 +105,8 @@ Public Class TunerValues
         If usetextind <> "" Then
             Dim tmp As Decimal
             If Decimal.TryParse(Form1.foundArr(Form1.editArrayNumber, 3), Globalization.NumberStyles.Any, Globalization.CultureInfo.InvariantCulture, tmp) Then
-                ' Shown in the current culture, but saved later as typed, without conversion.
-                inductanceText.Text = tmp.ToString(Globalization.CultureInfo.CurrentCulture)
+                ' Shown in the invariant culture, as stored, since it is saved later as typed.
+                inductanceText.Text = tmp.ToString(Globalization.CultureInfo.InvariantCulture)
             Else
                 inductanceText.Text = "0"
             End If
@@ -317,14 +317,16 @@ Public Class TunerValues
     ''' Keeps the value from before the notch; the first ValueChanged after it compares against this
     ''' to get the direction.
     ''' </summary>
-    Private Sub TunerValTuneNew_MouseWheel(sender As Object, e As EventArgs) Handles TunerValTuneNew.MouseWheel
-        nudWheel = True
+    Private Sub TunerValTuneNew_MouseWheel(sender As Object, e As MouseEventArgs) Handles TunerValTuneNew.MouseWheel
+        ' Set only when the notch can move the value; at the limit no ValueChanged would clear it.
+        nudWheel = If(e.Delta > 0, TunerValTuneNew.Value < TunerValTuneNew.Maximum, TunerValTuneNew.Value > TunerValTuneNew.Minimum)
         wheelCT = 0
         lv = TunerValTuneNew.Value
     End Sub
 
-    Private Sub TunerValLoadNew_MouseWheel(sender As Object, e As EventArgs) Handles TunerValLoadNew.MouseWheel
-        nudWheel = True
+    Private Sub TunerValLoadNew_MouseWheel(sender As Object, e As MouseEventArgs) Handles TunerValLoadNew.MouseWheel
+        ' Set only when the notch can move the value; at the limit no ValueChanged would clear it.
+        nudWheel = If(e.Delta > 0, TunerValLoadNew.Value < TunerValLoadNew.Maximum, TunerValLoadNew.Value > TunerValLoadNew.Minimum)
         wheelCT = 0
         lv = TunerValLoadNew.Value
     End Sub

@@ -87,6 +87,22 @@ Public Class TunerValuesTests
                                Ui.Run(Sub() Assert.True(tv.Visible))
                                Assert.Equal(Ui.DefaultCsv, Csv())
                            Next
+                           ' where the decimal separator is a comma, a stored 1.5 still shows as 1.5 and saves
+                           Ui.Run(Sub() tv.Close())
+                           ' (UI steps run in the calling thread's culture)
+                           Dim culture = Thread.CurrentThread.CurrentCulture
+                           Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                           Try
+                               tv = Open(14074)
+                               Ui.Run(Sub() Assert.Equal("1.5", tv.Controls("TunerValIndNew").Text))
+                               Ui.Post(Sub() tv.BtnSaveClose.PerformClick())
+                               Assert.Equal("", Ui.CloseMessageBox(1000))
+                               Assert.True(Ui.WaitFor(Function() Not tv.Visible))
+                               Assert.Equal("Record for 14074 (ATU1) updated.", Ui.Run(Function() Ui.Main.lblMsg.Text))
+                               Assert.True(Ui.WaitFor(Function() Not Ui.Main.pnlMsg.Visible, 5000))
+                           Finally
+                               Thread.CurrentThread.CurrentCulture = culture
+                           End Try
                        End Sub, "Misc/UseTextInd=1")
         Finally
             Restore()
