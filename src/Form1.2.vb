@@ -153,8 +153,9 @@ Partial Public Class Form1
                     LabelMatch.ForeColor = Color.GreenYellow
                 Else
                     ' A non-exact match shows the stored frequency as a whole number with group
-                    ' separators. For example, 14074.6 becomes "( found 14,075 )".
-                    LabelMatch.Text = "( found " & String.Format("{0:#,##0}", CInt(arr(0, 4))) & " )"
+                    ' separators. For example, 14074.6 becomes "( found 14,075 )". A frequency that
+                    ' is not a number shows as stored.
+                    LabelMatch.Text = "( found " & If(IsNumeric(arr(0, 4)), String.Format("{0:#,##0}", CInt(arr(0, 4))), arr(0, 4)) & " )"
                     LabelMatch.ForeColor = Color.GreenYellow
                 End If
                 '--------------------------------------------------------------------------------
@@ -205,8 +206,12 @@ Partial Public Class Form1
                     Catch ex As Exception
                         devicefw_tune = ""
                     End Try
-                    Dim valueFreq = CDbl(arr(1, 4))
-                    devicefw_freq = valueFreq.ToString("F3")
+                    Try
+                        Dim valueFreq = CDbl(arr(1, 4))
+                        devicefw_freq = valueFreq.ToString("F3")
+                    Catch ex As Exception
+                        devicefw_freq = ""
+                    End Try
                     ' --------------------------------------------------------------------------------
                     writer.WriteStartElement("Load")
                     writer.WriteElementString("Text", devicefw_load)
@@ -248,7 +253,7 @@ Partial Public Class Form1
                         LabelMatch2.Text = "exact match"
                         LabelMatch2.ForeColor = Color.GreenYellow
                     Else
-                        LabelMatch2.Text = "( found " & String.Format("{0:#,##0}", CInt(arr(1, 4))) & " )"
+                        LabelMatch2.Text = "( found " & If(IsNumeric(arr(1, 4)), String.Format("{0:#,##0}", CInt(arr(1, 4))), arr(1, 4)) & " )"
                         LabelMatch2.ForeColor = Color.GreenYellow
                     End If
                 End If
@@ -287,8 +292,12 @@ Partial Public Class Form1
                     Catch ex As Exception
                         devicefw_tune = ""
                     End Try
-                    Dim valueFreq = CDbl(arr(2, 4))
-                    devicefw_freq = valueFreq.ToString("F3")
+                    Try
+                        Dim valueFreq = CDbl(arr(2, 4))
+                        devicefw_freq = valueFreq.ToString("F3")
+                    Catch ex As Exception
+                        devicefw_freq = ""
+                    End Try
                     ' --------------------------------------------------------------------------------
                     writer.WriteStartElement("Load")
                     writer.WriteElementString("Text", devicefw_load)
@@ -330,7 +339,7 @@ Partial Public Class Form1
                         LabelMatch3.Text = "exact match"
                         LabelMatch3.ForeColor = Color.GreenYellow
                     Else
-                        LabelMatch3.Text = "( found " & String.Format("{0:#,##0}", CInt(arr(2, 4))) & " )"
+                        LabelMatch3.Text = "( found " & If(IsNumeric(arr(2, 4)), String.Format("{0:#,##0}", CInt(arr(2, 4))), arr(2, 4)) & " )"
                         LabelMatch3.ForeColor = Color.GreenYellow
                     End If
                 End If
