@@ -233,7 +233,7 @@ Module helper
                             Dim pid As Double = myProcess.Id
                             ' Quotes are stripped so a quoted path can equal ExecutablePath. A
                             ' command line that carries arguments does not match.
-                            foundFile = Replace(obj("CommandLine").ToString(), """", "")
+                            foundFile = Replace(CStr(obj("CommandLine")), """", "")
 
                             ' The current process is skipped by its Id. Both Ids are held as
                             ' Double so they compare directly.
@@ -286,7 +286,7 @@ Module helper
                     Return False
                 End If
                 ' The part is a String here and is converted to a number for the comparison.
-                If rank > 255 Then Return False
+                If rank > 255 Or rank < 0 Then Return False
             Next
 
             Return True
@@ -298,9 +298,9 @@ Module helper
     Public Function isValidPort(portStr) As Boolean
         Try
             Dim str As String = portStr
-            Dim tstVal As Double = 0
-            ' Any text that parses as a Double is accepted, e.g. "7300" or "1.5".
-            If Double.TryParse(str, tstVal) = False Then
+            Dim tstVal As Integer = 0
+            ' Only a whole number from 1 to 65535 is accepted, e.g. "7300" but not "1.5" or "0".
+            If Integer.TryParse(str, tstVal) = False OrElse tstVal < 1 OrElse tstVal > 65535 Then
                 Return False
             End If
             Return True

@@ -72,13 +72,6 @@ Public Class settings
 
         If cbUseVFOFreq.Checked Then useVfoFreq = "1" Else useVfoFreq = "0"
 
-        ' TopMost takes effect on the main window at once; "off" is stored as an empty string.
-        If cbOnTop.Checked Then
-            onTop = "1"
-            Form1.TopMost = True
-        Else
-            Form1.TopMost = False
-        End If
 
 
 
@@ -99,6 +92,14 @@ Public Class settings
         If helper.IsIPAddressValid(udpOutAddress) = False Then
             MsgBox("IP for UDP " & udpOutAddress & " is not valid!")
             Exit Sub
+        End If
+
+        ' TopMost takes effect on the main window at once; "off" is stored as an empty string.
+        If cbOnTop.Checked Then
+            onTop = "1"
+            Form1.TopMost = True
+        Else
+            Form1.TopMost = False
         End If
 
         helper.INI_WriteValueToFile("Connection", "Type", commType, Form1.inifile)
