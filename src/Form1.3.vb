@@ -229,7 +229,7 @@ Partial Public Class Form1
 
                 End If
             Catch ex As Exception
-
+                MsgBox("Split could not be set: " & ex.Message)
             End Try
         Else
             'TCI mode
@@ -375,6 +375,7 @@ Partial Public Class Form1
             'Set OwnerDraw to True And add a handler For the Draw event
             'and for the tooltip background color
             ToolTipUDP.OwnerDraw = True
+            RemoveHandler ToolTipUDP.Draw, AddressOf OnToolTipDraw
             AddHandler ToolTipUDP.Draw, AddressOf OnToolTipDraw
 
             'check if ini contains valid ip/port?

@@ -229,6 +229,7 @@ Partial Public Class Form1
         ToolTipbtnTCI.InitialDelay = 1000
         ToolTipbtnTCI.ReshowDelay = 500
         ToolTipbtnTCI.IsBalloon = True
+        ToolTipbtnTCI.SetToolTip(LblTuneButton, "Click to start or stop tuning (TCI)")
 
         ' This is set before InitApplication so that stopAllConnections also tears down the TCI
         ' link.

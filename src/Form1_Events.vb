@@ -172,6 +172,7 @@ Partial Public Class Form1
             lblUDPOut.ForeColor = Color.DimGray
             ToolTipUDP.SetToolTip(lblUDPOut, "UDP-Output not enabled in setup." + vbCrLf + "Click to open setup")
             ToolTipUDP.OwnerDraw = True
+            RemoveHandler ToolTipUDP.Draw, AddressOf OnToolTipDraw
             AddHandler ToolTipUDP.Draw, AddressOf OnToolTipDraw
         End If
 
@@ -439,7 +440,7 @@ Partial Public Class Form1
     End Sub
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles load.Click
 
-        LoadCSVData()
+        If Not LoadCSVData() Then MsgBox("There is a problem with the tuner.csv. Please check the file in the application directory")
     End Sub
 
     ''' <summary>

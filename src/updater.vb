@@ -46,9 +46,9 @@ Public Class updater
             Using client As New HttpClient()
                 ' Applies process-wide and limits later connections to TLS 1.2.
                 ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
-                Dim latestVersion As String = Await client.GetStringAsync(myResponseStr)
-                ' Exact text comparison, so any difference, not only a higher number, shows the
-                ' notice.
+                Dim latestVersion As String = (Await client.GetStringAsync(myResponseStr)).Trim()
+                ' Exact comparison of the trimmed text, so any difference, not only a higher
+                ' number, shows the notice.
                 If latestVersion = thisVersionStr Then
 
                 Else
@@ -72,6 +72,7 @@ Public Class updater
                                    ' form closes on the seventh tick, about 7 seconds after
                                    ' showing.
                                    closecounter = 6
+                                   timerCount = 0
                                    Button1.Text = "OK (" & closecounter & ")"
                                    ' Restarting gives a full first interval if the form is already
                                    ' counting down.
@@ -100,6 +101,7 @@ Public Class updater
 
                         lblTitle.Text = Application.ProductName & " - Update available"
                         closecounter = 6
+                        timerCount = 0
                         Button1.Text = "OK (" & closecounter & ")"
                         TimerAutoClose.Stop()
                         TimerAutoClose.Start()
