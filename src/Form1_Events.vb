@@ -438,7 +438,7 @@ Partial Public Class Form1
         filterfreq = filterfreqtmp
 
     End Sub
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles load.Click
+    Private Sub load_Click(sender As Object, e As EventArgs) Handles load.Click
 
         If Not LoadCSVData() Then MsgBox("There is a problem with the tuner.csv. Please check the file in the application directory")
     End Sub
@@ -498,14 +498,14 @@ Partial Public Class Form1
         End Try
     End Function
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles clear.Click
+    Private Sub clear_Click(sender As Object, e As EventArgs) Handles clear.Click
 
         ' Removing the filter shows the whole loaded table again.
         bs.RemoveFilter()
 
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles filter.Click
+    Private Sub filter_Click(sender As Object, e As EventArgs) Handles filter.Click
 
         Dim result As String = "Frequency < " & 3731 & " AND " & "Frequency > " & 3700
 

@@ -488,7 +488,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub Button2_Click_1(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         receivedTxt.Clear()
     End Sub
 End Class

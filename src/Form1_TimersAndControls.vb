@@ -59,7 +59,7 @@ Partial Public Class Form1
         SplashScreen2.BringToFront()
     End Sub
 
-    Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
     End Sub
 
 
@@ -173,7 +173,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PicEditTunerValues.Click
+    Private Sub PicEditTunerValues_Click(sender As Object, e As EventArgs) Handles PicEditTunerValues.Click
         'Fine Tune edit
         'show setup window for tuner values
         editArrayNumber = 0
@@ -185,7 +185,7 @@ Partial Public Class Form1
     ''' once TCITuning is cleared outside this handler, and the button then returns to the colour
     ''' for the current power state.
     ''' </summary>
-    Private Sub Timer3_Tick(sender As Object, e As EventArgs) Handles TimerTCITune.Tick
+    Private Sub TimerTCITune_Tick(sender As Object, e As EventArgs) Handles TimerTCITune.Tick
         'format button blink?
         timerTCITuneSeconds += 1
         If LblTuneButton.BackColor = Color.Red Then
@@ -303,7 +303,7 @@ Partial Public Class Form1
     ''' websocket state 2 is treated as open. The listener is (re)started only when the socket is
     ''' open and no listener is running.
     ''' </summary>
-    Private Sub TimerTCIConnecting_Tick(sender As Object, e As EventArgs) Handles ListenerWatchDog.Tick
+    Private Sub ListenerWatchDog_Tick(sender As Object, e As EventArgs) Handles ListenerWatchDog.Tick
         watchDogTicks += 1
         If TCI.getWSState = 2 And Not TCI.listenerRunning Then
             'we have an open websocket, but have to start/restart listener
@@ -331,7 +331,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Form1_FormClosing_1(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         helper.writeDebug("Form1: Application exit. Bye & 73 de Max, XX0ABC")
 

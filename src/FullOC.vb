@@ -2,7 +2,7 @@ Public Class FullOC
     ''' <summary>
     ''' Variable to shared-memory from TCI, MainModule
     ''' </summary>
-    Private _myVariable As Boolean
+    Private _commState As Boolean
 
     ''' <summary>
     ''' Raised if value has changed, MainModule
@@ -14,14 +14,14 @@ Public Class FullOC
     ''' </summary>
     Public Property commState As Boolean
         Get
-            Return _myVariable
+            Return _commState
         End Get
         Set(value As Boolean)
             'raise the change only if value has changed
-            If _myVariable <> value Then
+            If _commState <> value Then
                 ' The field is set before the event is raised, so handlers read the new value;
                 ' assigning the same value again raises nothing.
-                _myVariable = value
+                _commState = value
                 OnVariableChanged()
             End If
         End Set

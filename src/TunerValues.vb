@@ -15,7 +15,7 @@ Public Class TunerValues
 
     Public inductanceText
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles BtnCancel.Click
+    Private Sub BtnCancel_Click(sender As Object, e As EventArgs) Handles BtnCancel.Click
         Close()
     End Sub
     Private Sub TunerValues_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -145,7 +145,7 @@ Public Class TunerValues
 
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles BtnSaveClose.Click
+    Private Sub BtnSaveClose_Click(sender As Object, e As EventArgs) Handles BtnSaveClose.Click
         If TunerValDevice.Text = "" Then
             MsgBox("Sorry, but we need a device.")
             Exit Sub
@@ -296,7 +296,7 @@ Public Class TunerValues
 
     End Sub
 
-    Private Sub Label7_Click(sender As Object, e As EventArgs) Handles StoredTunerFreq.Click
+    Private Sub StoredTunerFreq_Click(sender As Object, e As EventArgs) Handles StoredTunerFreq.Click
 
     End Sub
 

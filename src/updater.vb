@@ -41,12 +41,12 @@ Public Class updater
     Public Async Function CheckVersionAsync() As Task
         Try
             Dim thisVersionStr = Application.ProductVersion
-            Dim myResponseStr As String = "https://www.tuner-site.example/wordp/wp-content/uploads/tunerreminder-version.txt"
+            Dim versionUrl As String = "https://www.tuner-site.example/wordp/wp-content/uploads/tunerreminder-version.txt"
 
             Using client As New HttpClient()
                 ' Applies process-wide and limits later connections to TLS 1.2.
                 ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
-                Dim latestVersion As String = (Await client.GetStringAsync(myResponseStr)).Trim()
+                Dim latestVersion As String = (Await client.GetStringAsync(versionUrl)).Trim()
                 ' Exact comparison of the trimmed text, so any difference, not only a higher
                 ' number, shows the notice.
                 If latestVersion = thisVersionStr Then

@@ -8,7 +8,7 @@ Public Class TunerValuesTests
                           f.isSplit = False
                           f.TXFreqLbl.Text = freq
                           LookupRulesTests.Lookup(freq, "")
-                          GetType(Form1).GetMethod("PictureBox1_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.PicEditTunerValues, EventArgs.Empty})
+                          GetType(Form1).GetMethod("PicEditTunerValues_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.PicEditTunerValues, EventArgs.Empty})
                           Return Global.TunerReminder.My.MyProject.Forms.TunerValues
                       End Function)
     End Function
