@@ -228,7 +228,6 @@ Partial Public Class Form1
         ToolTipbtnTCI.AutoPopDelay = 1000
         ToolTipbtnTCI.InitialDelay = 1000
         ToolTipbtnTCI.ReshowDelay = 500
-        ToolTipbtnTCI.IsBalloon = True
         ToolTipbtnTCI.SetToolTip(LblTuneButton, "Click to start or stop tuning (TCI)")
 
         ' This is set before InitApplication so that stopAllConnections also tears down the TCI

@@ -20,7 +20,7 @@ Partial Public Class Form1
         If INI_ReadValueFromFile("Misc", "Debug", "", inifile) = "1" Then
             debugLog = True
             writeDebug("Form1: InitApplication() Start Debug")
-            writeDebug("Form1: InitApplication() Version: " & Application.ProductVersion.ToString)
+            writeDebug("Form1: InitApplication() Version: " & Application.ProductVersion)
         End If
 
 
@@ -518,8 +518,6 @@ Partial Public Class Form1
     Public Sub FilterData(ByVal newfreq As Integer)
 
 
-        Dim foundArrLine(2) As String
-
         ' A stored frequency of 0 only primes freqOld, and no lookup runs. InitApplication sets
         ' freqOld to 1, so the first real frequency after start counts as a change.
         If freqOld = 0 Then
@@ -565,8 +563,6 @@ Partial Public Class Form1
 
         Dim result As String = "Frequency < " & tmpUpper & " AND " & "Frequency > " & tmpLower
         bs.Filter = result
-
-        Dim cnt As Integer = bs.Count
 
         If bs.Count = 0 Then
             writeFoundInfoNew(foundArr)

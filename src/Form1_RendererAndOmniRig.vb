@@ -4,11 +4,9 @@ Option Strict On
 Imports System.Net.Sockets
 Imports System.Threading
 Imports OmniRig
-Imports TunerReminder.OmniRigEngine
 Imports System.Threading.Tasks
 Imports System.Runtime.InteropServices
 
-Imports TunerReminder.SerialClass
 Imports System.Net.Dns
 
 Partial Public Class Form1

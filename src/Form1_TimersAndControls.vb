@@ -305,7 +305,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub ListenerWatchDog_Tick(sender As Object, e As EventArgs) Handles ListenerWatchDog.Tick
         watchDogTicks += 1
-        If TCI.getWSState = 2 And Not TCI.listenerRunning Then
+        If TCI.getWSState = Net.WebSockets.WebSocketState.Open And Not TCI.listenerRunning Then
             'we have an open websocket, but have to start/restart listener
             helper.writeDebug("Form1: ListenerWatchDog() websockt open! (re)starting Listener")
             ' Wait(1000) blocks the UI thread for at most one second. If the start takes longer,
@@ -431,9 +431,9 @@ Partial Public Class Form1
 
         alpha = Math.Max(0, Math.Min(1, alpha))
 
-        red = (1 - alpha) * System.Convert.ToInt32(firstcolor.R) + alpha * System.Convert.ToInt32(secondcolor.R)
-        blue = (1 - alpha) * System.Convert.ToInt32(firstcolor.B) + alpha * System.Convert.ToInt32(secondcolor.B)
-        green = (1 - alpha) * System.Convert.ToInt32(firstcolor.G) + alpha * System.Convert.ToInt32(secondcolor.G)
+        red = (1 - alpha) * firstcolor.R + alpha * secondcolor.R
+        blue = (1 - alpha) * firstcolor.B + alpha * secondcolor.B
+        green = (1 - alpha) * firstcolor.G + alpha * secondcolor.G
 
         ' Convert.ToByte rounds halves to even. For example, 102.5 becomes 102.
         Return System.Drawing.Color.FromArgb(255, System.Convert.ToByte(red), System.Convert.ToByte(green), System.Convert.ToByte(blue))

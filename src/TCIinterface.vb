@@ -74,7 +74,6 @@ Public Module TCIinterface
                             ' Converting Double to Integer rounds half to even. 14074000 gives
                             ' 14074, 14074500 gives 14074 and 14075500 gives 14076.
                             freqInt = freqDbl
-                            freqStr = FormatNumber(freqInt, 3)
                             ' Uses the current culture's group separator, e.g. "14,074".
                             freqStr = String.Format("{0:#,##0}", freqInt)
                             ' "0" is VFO A. Any other index is treated as VFO B.
@@ -119,7 +118,7 @@ Public Module TCIinterface
                 Case "device"
                     ' Cleared on disconnect, so the next device message counts as the first.
                     tcidevice = content(0)
-                    My.Forms.Form1.writeConnStatus(0, "connected", "TCI") 'set green light (connected)
+                    My.Forms.Form1.writeConnStatus(False, "connected", "TCI") 'set green light (connected)
 
                 Case "trx"
                     If content(0) = recnr Then

@@ -29,15 +29,15 @@ Public Class TunerValues
         If usetextind = "" Then ' inludes not set, not 0 or 1
             inductanceUpDown = New NumericUpDown
             With inductanceUpDown
-                .Location = New Point(&H1A, &HC) '26,12
+                .Location = New Point(26, 12)
                 .Size = New Size(228, 20)
                 .TabIndex = 21
                 Me.Controls.Add(inductanceUpDown)
                 ' Save looks the inductance input up by this name in Controls, so both variants
                 ' must keep it.
                 .Name = "TunerValIndNew"
-                ' This replaces the location set above; &H4B, &H7B is 75, 123.
-                .Location = New Point(&H4B, &H7B)
+                ' This replaces the location set above.
+                .Location = New Point(75, 123)
                 .Width = 60
                 .Height = 20
                 .Minimum = 0
@@ -51,12 +51,12 @@ Public Class TunerValues
         Else
             inductanceText = New TextBox
             With inductanceText
-                .Location = New Point(&H1A, &HC) '26,12
+                .Location = New Point(26, 12)
                 .Size = New Size(228, 20)
                 .TabIndex = 21
                 Me.Controls.Add(inductanceText)
                 .Name = "TunerValIndNew"
-                .Location = New Point(&H4B, &H7B)
+                .Location = New Point(75, 123)
                 .Width = 60
                 .Height = 20
             End With
@@ -221,7 +221,7 @@ Public Class TunerValues
             If usetextind = "" Then
                 ' inludes not set, not 0 or 1
                 Dim tmp = CType(Me.Controls("TunerValIndNew"), NumericUpDown)
-                Form1.bs.Current("Inductance") = CType(tmp, NumericUpDown).Value.ToString(Globalization.CultureInfo.InvariantCulture)
+                Form1.bs.Current("Inductance") = tmp.Value.ToString(Globalization.CultureInfo.InvariantCulture)
             Else
                 Dim tmp = Controls("TunerValIndNew").Text()
                 If tmp.Contains(",") Then

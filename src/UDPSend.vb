@@ -11,8 +11,6 @@ Module UDPSend
     Private bytCommand() As Byte = {}
     Private udpClient As New UdpClient()
 
-
-    Private pRet As Integer
     Public sendcount As Long
 
     Public Sub connect(ipaddress, port)
@@ -48,7 +46,7 @@ Module UDPSend
         Try
             ' ASCII turns any non-ASCII character into "?".
             bytCommand = Encoding.ASCII.GetBytes(txt)
-            pRet = udpClient.Send(bytCommand, bytCommand.Length)
+            udpClient.Send(bytCommand, bytCommand.Length)
             ' Counts only sends that did not throw.
             sendcount = sendcount + 1
         Catch ex As Exception

@@ -207,7 +207,6 @@ Module helper
     ''' directory (comparing full pathnames)
     ''' </summary>
     Public Sub checkRunningInstance()
-        Dim objProc As New Process
         Dim myProcess As Process
         Dim foundFile As String
 
@@ -280,9 +279,8 @@ Module helper
                 Return False
             End If
             For Each rank In addr1
-                Dim test As String = rank
                 Dim i As Integer = 1
-                If Not Integer.TryParse(test, i) Then
+                If Not Integer.TryParse(rank, i) Then
                     Return False
                 End If
                 ' The part is a String here and is converted to a number for the comparison.
@@ -297,10 +295,9 @@ Module helper
 
     Public Function isValidPort(portStr) As Boolean
         Try
-            Dim str As String = portStr
             Dim tstVal As Integer = 0
             ' Only a whole number from 1 to 65535 is accepted, e.g. "7300" but not "1.5" or "0".
-            If Integer.TryParse(str, tstVal) = False OrElse tstVal < 1 OrElse tstVal > 65535 Then
+            If Integer.TryParse(portStr, tstVal) = False OrElse tstVal < 1 OrElse tstVal > 65535 Then
                 Return False
             End If
             Return True

@@ -58,9 +58,6 @@ Public Class updater
                                    lblThisVersion.Text = thisVersionStr
                                    lblLatestVersion.Text = latestVersion
 
-                                   Dim mainscreenWidth As Integer = My.Computer.Screen.Bounds.Width
-                                   Dim mainscreenHeight As Integer = My.Computer.Screen.Bounds.Height
-
                                    Dim FormLeft As Integer = Form1.Left
                                    Dim FormTop As Integer = Form1.Top
                                    ' Saved so the timer can restore the main window's on-top state
@@ -91,9 +88,6 @@ Public Class updater
                         ' Direct update if already on the GUI thread
                         lblThisVersion.Text = thisVersionStr
                         lblLatestVersion.Text = latestVersion
-
-                        Dim mainscreenWidth As Integer = My.Computer.Screen.Bounds.Width
-                        Dim mainscreenHeight As Integer = My.Computer.Screen.Bounds.Height
 
                         Dim FormLeft As Integer = Form1.Left
                         Dim FormTop As Integer = Form1.Top
