@@ -1,4 +1,4 @@
-' A plain stand-in for the radio software's TCI server, so TunerReminder's TCI jobs
+' A plain stand-in for the radio software's TCI server, so TunerReminder's TCI features
 ' can be run without a radio: a person types the radio's messages.
 ' Usage: dotnet run --project stubs/TCIServer -- PORT
 ' Listens on ws://127.0.0.1:PORT/ only, serves one client at a time. Each line typed on

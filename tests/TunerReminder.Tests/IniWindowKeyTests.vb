@@ -1,6 +1,6 @@
 ''' <summary>
-''' The INI as the program uses it, window position (job 12), On top (job 11), the donation key
-''' (job 14, refusal only: no key is made) and the debug log (job 16).
+''' The INI as the program uses it: window position, On top, the donation key (refusal only: no
+''' key is made) and the debug log.
 ''' </summary>
 Public Class IniWindowKeyTests
 

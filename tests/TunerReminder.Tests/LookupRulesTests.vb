@@ -1,4 +1,4 @@
-''' <summary>Job 2, the lookup: the rules of FilterData.</summary>
+''' <summary>The lookup: the rules of FilterData.</summary>
 Public Class LookupRulesTests
 
     ''' <summary>Looks freq up after a move (on the UI thread) and returns the rows found, as "ATU2 14080 exact|ATU1 14074|".</summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 7, the OmniRig link, and job 6's OmniRig split toggle. The program makes stubs/OmniRig's
+''' The OmniRig link and the OmniRig split toggle. The program makes stubs/OmniRig's
 ''' engine itself (INI Connection/Type=OmniRig); the test drives the rig it selected.
 ''' </summary>
 Public Class OmniRigTests

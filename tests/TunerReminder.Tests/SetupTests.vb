@@ -1,4 +1,4 @@
-''' <summary>Job 10, the Setup window: it saves the settings after its checks, then restarts the connections.</summary>
+''' <summary>The Setup window: it saves the settings after its checks, then restarts the connections.</summary>
 Public Class SetupTests
 
     Private Shared Function Setup() As settings

@@ -1,4 +1,4 @@
-''' <summary>Jobs 8 and 9: add, change and delete tuner values in the TunerValues window; tuner.csv is rewritten.</summary>
+''' <summary>Add, change and delete tuner values in the TunerValues window; tuner.csv is rewritten.</summary>
 Public Class TunerValuesTests
 
     ''' <summary>Looks freq up and opens TunerValues on the first row, as its edit icon does.</summary>

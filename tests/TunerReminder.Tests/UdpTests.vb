@@ -1,4 +1,4 @@
-''' <summary>Job 3, UDP output: each lookup is sent as XML to the configured address and port.</summary>
+''' <summary>UDP output: each lookup is sent as XML to the configured address and port.</summary>
 Public Class UdpTests
 
     ''' <summary>A listener on 127.0.0.1 at a free port (above 32767 on Linux).</summary>
