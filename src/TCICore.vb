@@ -112,7 +112,6 @@ Public Class TCICore
         helper.writeDebug("TCICore: sendTCI() txt=" & txt)
         If ws.State = WebSocketState.Open Then
             helper.writeDebug("TCICore: sendTCI() websocket open")
-            sendTci = True
             Dim bytes As Byte() = Encoding.UTF8.GetBytes(txt)
             ' The send is not awaited, so True means the send was started, not that it completed.
             ws.SendAsync(New ArraySegment(Of Byte)(bytes), WebSocketMessageType.Text, True, CancellationToken.None)
@@ -226,7 +225,6 @@ Public Class TCICore
                         Form1.receivedTxt.Text = Form1.receivedTxt.Text & buf & vbCrLf
                         helper.writeDebug("TCICore: startListener() received from TCI=" & buf)
                         parseTCI(buf)
-                        buf = ""
                     End If
                 End If
             Loop Until receiveResult.EndOfMessage  'return only if message complete
