@@ -158,13 +158,13 @@ Public Class TunerValues
         End If
 
         Dim row As DataRow
-        Dim inductanceUpDownValue As String = ""
+        Dim inductanceValue As String = ""
 
         If (usetextind = "") Then
             ' inludes not set, not 0 or 1
             Dim tmp = Controls("TunerValIndNew")
             If tmp IsNot Nothing AndAlso TypeOf tmp Is NumericUpDown Then
-                inductanceUpDownValue = CType(tmp, NumericUpDown).Value.ToString(Globalization.CultureInfo.InvariantCulture)
+                inductanceValue = CType(tmp, NumericUpDown).Value.ToString(Globalization.CultureInfo.InvariantCulture)
             End If
         Else
             Dim tmp = Controls("TunerValIndNew").Text()
@@ -172,7 +172,7 @@ Public Class TunerValues
                 MsgBox("Comma is not allowed in Inductance (CSV restriction).")
                 Exit Sub
             End If
-            inductanceUpDownValue = tmp
+            inductanceValue = tmp
         End If
 
         ' properties for new entry 
@@ -193,7 +193,7 @@ Public Class TunerValues
                 row("Tune") = Convert.ToInt32(TunerValTuneNew.Value).ToString(Globalization.CultureInfo.InvariantCulture)
                 row("Load") = Convert.ToInt32(TunerValLoadNew.Value).ToString(Globalization.CultureInfo.InvariantCulture)
             End If
-            row("Inductance") = inductanceUpDownValue
+            row("Inductance") = inductanceValue
 
 
             dt.Rows.Add(row)
